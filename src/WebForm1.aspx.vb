@@ -33,21 +33,21 @@ Public Class WebForm1
     ''' </summary>
     Private Sub Page_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         'Put user code to initialize the page here
+
+        'On load, set the resources for spanish
+        Dim userLang As String = Request.UserLanguages(0)
+
+        'For testing: Comment out below line to return to standard browser behavior
+        userLang = "es-MX"
+
+        ' CurrentCulture controls number and currency formatting. CreateSpecificCulture turns
+        ' a neutral name such as "es" into a specific culture.
+        System.Threading.Thread.CurrentThread.CurrentCulture = System.Globalization.CultureInfo.CreateSpecificCulture(userLang)
+        ' CurrentUICulture picks the satellite resource set that GetString reads. It must be
+        ' set before the lookups below.
+        System.Threading.Thread.CurrentThread.CurrentUICulture = New System.Globalization.CultureInfo(userLang)
+
         If Not IsPostBack Then
-
-            'On load, set the resources for spanish
-            Dim userLang As String = Request.UserLanguages(0)
-
-            'For testing: Comment out below line to return to standard browser behavior
-            userLang = "es-MX"
-
-            ' CurrentCulture controls number and currency formatting. CreateSpecificCulture turns
-            ' a neutral name such as "es" into a specific culture.
-            System.Threading.Thread.CurrentThread.CurrentCulture = System.Globalization.CultureInfo.CreateSpecificCulture(userLang)
-            ' CurrentUICulture picks the satellite resource set that GetString reads. It must be
-            ' set before the lookups below.
-            System.Threading.Thread.CurrentThread.CurrentUICulture = New System.Globalization.CultureInfo(userLang)
-
             'Use the resource strings in the control objects
             head1.InnerHtml = gStrings.GetString("webform1.head1")
             p1.InnerHtml = gStrings.GetString("webform1.p1")
