@@ -35,7 +35,7 @@ Public Class WebForm1
         'Put user code to initialize the page here
 
         'On load, set the resources for spanish
-        Dim userLang As String = Request.UserLanguages(0)
+        Dim userLang As String = If(Request.UserLanguages?(0), System.Globalization.CultureInfo.CurrentCulture.Name)
 
         'For testing: Comment out below line to return to standard browser behavior
         userLang = "es-MX"
@@ -67,8 +67,13 @@ Public Class WebForm1
     ''' Parsing and the "C" format both use the thread's CurrentCulture at the time of the click.
     ''' </summary>
     Private Sub butOK_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles butOK.Click
-        'Display the resulting currency
-        lblCurrency.Text = Convert.ToDouble(txtCurrency.Text).ToString("C")
+        'Display the resulting currency; an amount that is not a number clears it
+        Dim amount As Double
+        If Double.TryParse(txtCurrency.Text, amount) Then
+            lblCurrency.Text = amount.ToString("C")
+        Else
+            lblCurrency.Text = ""
+        End If
     End Sub
 
     Protected WithEvents sp2 As System.Web.UI.HtmlControls.HtmlGenericControl

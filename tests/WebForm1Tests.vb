@@ -31,15 +31,32 @@ Public Class WebForm1Tests
     End Function
 
     <Fact>
-    Public Async Function OkShowsTheAmountAsMexicanCurrency() As Task
-        Dim page = Await client.GetStringAsync(PageUrl)
-        Dim fields As New Dictionary(Of String, String) From {{"txtCurrency", "1234.5"}, {"butOK", "Aceptar"}}
+    Public Async Function NoLanguageHeaderStillShowsTheSpanishTexts() As Task
+        Using bare As New HttpClient()
+            AssertSpanish(Await bare.GetStringAsync(PageUrl))
+        End Using
+    End Function
+
+    ''' <summary>Posts the form in page with the amount typed and OK pressed, and returns the page that comes back.</summary>
+    Private Async Function ClickOk(page As String, amount As String) As Task(Of String)
+        Dim fields As New Dictionary(Of String, String) From {{"txtCurrency", amount}, {"butOK", "Aceptar"}}
         For Each hidden As Match In Regex.Matches(page, "<input type=""hidden"" name=""([^""]+)"" id=""[^""]*"" value=""([^""]*)""")
             fields(hidden.Groups(1).Value) = hidden.Groups(2).Value
         Next
         Dim response = Await client.PostAsync(PageUrl, New FormUrlEncodedContent(fields))
-        Dim result = Await response.EnsureSuccessStatusCode().Content.ReadAsStringAsync()
+        Return Await response.EnsureSuccessStatusCode().Content.ReadAsStringAsync()
+    End Function
+
+    <Fact>
+    Public Async Function OkShowsTheAmountAsMexicanCurrency() As Task
+        Dim result = Await ClickOk(Await client.GetStringAsync(PageUrl), "1234.5")
         Assert.Contains("id=""lblCurrency"">$1,234.50</span>", result)
         AssertSpanish(result)
+    End Function
+
+    <Fact>
+    Public Async Function OkWithAnAmountThatIsNotANumberClearsTheCurrency() As Task
+        Dim shown = Await ClickOk(Await client.GetStringAsync(PageUrl), "1234.5")
+        Assert.Contains("id=""lblCurrency""></span>", Await ClickOk(shown, "abc"))
     End Function
 End Class
